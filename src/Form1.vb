@@ -176,6 +176,18 @@ Partial Public Class Form1
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub
+
+    Private Sub pnlHeader_Paint(ByVal sender As Object, ByVal e As PaintEventArgs)
+        _pnlHeaderRect = pnlHeader.ClientRectangle
+        _pnlHeaderBrush = New System.Drawing.Drawing2D.LinearGradientBrush(_pnlHeaderRect, Color.White, Color.LightSteelBlue, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
+        e.Graphics.FillRectangle(_pnlHeaderBrush, _pnlHeaderRect)
+    End Sub
+
+    Private Sub pnlBottom_Paint(ByVal sender As Object, ByVal e As PaintEventArgs)
+        _pnlBottomRect = pnlBottom.ClientRectangle
+        _pnlBottomBrush = New System.Drawing.Drawing2D.LinearGradientBrush(_pnlBottomRect, Color.LightSteelBlue, Color.White, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
+        e.Graphics.FillRectangle(_pnlBottomBrush, _pnlBottomRect)
+    End Sub
 #End Region
 
 End Class
