@@ -40,6 +40,7 @@ Partial Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If System.Environment.GetCommandLineArgs.Length() > 1 Then
             Me.Close()
+            Exit Sub
         End If
 
         Me.pnlConnectionError.Enabled = False
@@ -88,7 +89,7 @@ Partial Public Class Form1
             If Not e.Cancelled Then
                 Dim t_FileInfo As New FileInfo(_completeFileName)
 
-                If Not t_FileInfo.Length = _totalBytesToReceive OrElse t_FileInfo.Length = 0 Then
+                If e.Error IsNot Nothing OrElse (_totalBytesToReceive > 0 AndAlso Not t_FileInfo.Length = _totalBytesToReceive) OrElse t_FileInfo.Length = 0 Then
                     Me.pnlDownloadProgress.Enabled = False
                     Me.pnlDownloadProgress.SendToBack()
                     Me.pnlConnectionError.Enabled = True
